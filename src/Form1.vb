@@ -36,6 +36,7 @@ Public Class frmPrüfsumme
             Call rechnen(cmode)
         Else
             'Wenn die Dateiauswahl im Dialog abgebrochen wird, wird alles leer
+            Dateipfad = String.Empty
             PathTextBox.Text = String.Empty
             ResultTextBox.Text = String.Empty
         End If
@@ -154,5 +155,13 @@ Public Class frmPrüfsumme
 
     Private Sub ResultTextBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ResultTextBox.Click
         ResultTextBox.SelectAll()
+    End Sub
+
+    Private Sub FirstMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstMenuItem.Click
+        MsgBox(Me.Text & " " & My.Application.Info.Version.ToString(), MsgBoxStyle.Information, FirstMenuItem.Text)
+    End Sub
+
+    Private Sub SecondMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondMenuItem.Click
+        Me.Close()
     End Sub
 End Class

@@ -101,6 +101,8 @@ Public Class FormTests
             Browse(form, Nothing)
             Assert.Equal("", form.PathTextBox.Text)
             Assert.Equal("", form.ResultTextBox.Text)
+            form.Sha1RadioButton.Checked = True
+            Assert.Equal("", form.ResultTextBox.Text)
         End Using
     End Sub
 
@@ -143,5 +145,29 @@ Public Class FormTests
             Raise(form.ResultTextBox, "OnClick", EventArgs.Empty)
             Assert.Equal(AbcMd5, form.ResultTextBox.SelectedText)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub InfoShowsTitleAndVersion()
+        Dim message As String = Nothing
+        Using form As New frmPrüfsumme
+            form.Show()
+            WhenOpen("MessageBoxForm",
+                Sub(box)
+                    message = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(box)
+                    Find(Of Button)(box, Function(b) True).PerformClick()
+                End Sub,
+                AddressOf form.FirstMenuItem.PerformClick)
+        End Using
+        Assert.Contains("Prüfsumme", message)
+        Assert.Contains(GetType(frmPrüfsumme).Assembly.GetName().Version.ToString(), message)
+    End Sub
+
+    <Fact>
+    Public Sub ExitClosesTheWindow()
+        Dim form As New frmPrüfsumme
+        form.Show()
+        form.SecondMenuItem.PerformClick()
+        Assert.True(form.IsDisposed)
     End Sub
 End Class
