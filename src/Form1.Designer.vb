@@ -188,7 +188,7 @@ Partial Class frmPrüfsumme
         'frmPrüfsumme
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.AutoScroll = True
+        Me.AutoScroll = False
         Me.AutoSize = True
         Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.ClientSize = New System.Drawing.Size(456, 122)
@@ -209,6 +209,7 @@ Partial Class frmPrüfsumme
         Me.Menu = Me.AppMenu
         Me.MinimizeBox = False
         Me.Name = "frmPrüfsumme"
+        Me.Padding = New System.Windows.Forms.Padding(0, 0, 0, 19)
         Me.ShowIcon = False
         Me.Text = "Prüfsumme"
         Me.ResumeLayout(False)

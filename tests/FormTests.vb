@@ -148,6 +148,28 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub EveryControlStaysInsideTheWindowAsTheChecksumChanges()
+        Using form As New frmPrüfsumme
+            form.Show()
+            Drop(form, AbcFile())
+            form.Sha512RadioButton.Checked = True
+            AssertAllInside(form)
+            Dim wide As Integer = form.Width
+            form.Md5RadioButton.Checked = True
+            AssertAllInside(form)
+            Assert.True(form.Width < wide)
+        End Using
+    End Sub
+
+    Private Shared Sub AssertAllInside(ByVal form As Form)
+        Application.DoEvents()
+        Assert.False(form.HorizontalScroll.Visible OrElse form.VerticalScroll.Visible, "scrollbars")
+        For Each c As Control In form.Controls
+            Assert.True(form.ClientRectangle.Contains(c.Bounds), c.Name & " " & c.Bounds.ToString() & " outside " & form.ClientRectangle.ToString())
+        Next
+    End Sub
+
+    <Fact>
     Public Sub InfoShowsTitleAndVersion()
         Dim message As String = Nothing
         Using form As New frmPrüfsumme
