@@ -69,7 +69,7 @@ Public Class frmPrüfsumme
 
     Private Sub PathTextBox_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PathTextBox.DragEnter
         'Wenn Datei auf das Feld gezogen wird
-        e.Effect = DragDropEffects.Copy
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = DragDropEffects.Copy
     End Sub
 
     ''' <summary>
@@ -80,40 +80,47 @@ Public Class frmPrüfsumme
         'Wenn es keine Datei gibt, funtioniert der Rest nicht
         If Dateipfad = String.Empty Then Exit Sub
 
-        'Datei öffnen
-        Dim test2 As FileStream = File.OpenRead(Dateipfad)
+        Try
+            'Datei öffnen
+            Using test2 As FileStream = File.OpenRead(Dateipfad)
 
-        'Eine Kryptoprovider klasse verwenden und die Datei durch die Funktion verarbeiten lassen
-        Select Case method
-            ' Each hash byte becomes two hex characters: MD5 gives 32, SHA-1 40, SHA-256 64,
-            ' SHA-384 96 and SHA-512 128.
-            Case 1
-                Dim test As MD5CryptoServiceProvider = New MD5CryptoServiceProvider
-                Dim testbytes As Byte() = test.ComputeHash(test2)
-                'Ausgabe
-                ResultTextBox.Text = bytes2hex(testbytes)
-            Case 2
-                Dim test As SHA1Managed = New SHA1Managed
-                Dim testbytes As Byte() = test.ComputeHash(test2)
-                'Ausgabe
-                ResultTextBox.Text = bytes2hex(testbytes)
-            Case 3
-                Dim test As SHA256Managed = New SHA256Managed
-                Dim testbytes As Byte() = test.ComputeHash(test2)
-                'Ausgabe
-                ResultTextBox.Text = bytes2hex(testbytes)
-            Case 4
-                Dim test As SHA384Managed = New SHA384Managed
-                Dim testbytes As Byte() = test.ComputeHash(test2)
-                'Ausgabe
-                ResultTextBox.Text = bytes2hex(testbytes)
-            Case 5
-                Dim test As SHA512Managed = New SHA512Managed
-                Dim testbytes As Byte() = test.ComputeHash(test2)
-                'Ausgabe
-                ResultTextBox.Text = bytes2hex(testbytes)
-        End Select
-        test2.Close()
+                'Eine Kryptoprovider klasse verwenden und die Datei durch die Funktion verarbeiten lassen
+                Select Case method
+                    ' Each hash byte becomes two hex characters: MD5 gives 32, SHA-1 40, SHA-256 64,
+                    ' SHA-384 96 and SHA-512 128.
+                    Case 1
+                        Dim test As MD5CryptoServiceProvider = New MD5CryptoServiceProvider
+                        Dim testbytes As Byte() = test.ComputeHash(test2)
+                        'Ausgabe
+                        ResultTextBox.Text = bytes2hex(testbytes)
+                    Case 2
+                        Dim test As SHA1Managed = New SHA1Managed
+                        Dim testbytes As Byte() = test.ComputeHash(test2)
+                        'Ausgabe
+                        ResultTextBox.Text = bytes2hex(testbytes)
+                    Case 3
+                        Dim test As SHA256Managed = New SHA256Managed
+                        Dim testbytes As Byte() = test.ComputeHash(test2)
+                        'Ausgabe
+                        ResultTextBox.Text = bytes2hex(testbytes)
+                    Case 4
+                        Dim test As SHA384Managed = New SHA384Managed
+                        Dim testbytes As Byte() = test.ComputeHash(test2)
+                        'Ausgabe
+                        ResultTextBox.Text = bytes2hex(testbytes)
+                    Case 5
+                        Dim test As SHA512Managed = New SHA512Managed
+                        Dim testbytes As Byte() = test.ComputeHash(test2)
+                        'Ausgabe
+                        ResultTextBox.Text = bytes2hex(testbytes)
+                End Select
+            End Using
+        Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
+            'Ordner, gesperrte oder unlesbare Datei: keine Prüfsumme, nur die Meldung; das Feld behält seine Breite
+            ResultTextBox.Text = String.Empty
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
+            Exit Sub
+        End Try
 
         ' MeasureLabel sizes itself to its text and is drawn in the control colour, so it stays
         ' invisible while its width fits the hash; the result box takes that width and the

@@ -66,6 +66,18 @@ Public Class FormTests
         Return e.Effect
     End Function
 
+    ''' <summary>Runs act and returns the text of the message box that it shows, after closing it.</summary>
+    Private Shared Function MessageOf(ByVal act As Action) As String
+        Dim message As String = Nothing
+        WhenOpen("MessageBoxForm",
+            Sub(box)
+                message = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(box)
+                Find(Of Button)(box, Function(b) True).PerformClick()
+            End Sub,
+            act)
+        Return message
+    End Function
+
     <Fact>
     Public Sub MainShowsTheWindowWithMd5Checked()
         Dim title As String = Nothing, visible As Boolean, md5 As Boolean
@@ -114,6 +126,19 @@ Public Class FormTests
             Assert.Equal(DragDropEffects.Copy, Drop(form, path))
             Assert.Equal(path, form.PathTextBox.Text)
             Assert.Equal(AbcMd5, form.ResultTextBox.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DropOfTextIsRefusedAndOfAFolderShowsWhyThereIsNoChecksum()
+        Dim folder As String = IO.Path.GetTempPath()
+        Using form As New frmPrüfsumme
+            form.Show()
+            Dim text As New DragEventArgs(New DataObject(DataFormats.Text, "abc"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+            Raise(form.PathTextBox, "OnDragEnter", text)
+            Assert.Equal(DragDropEffects.None, text.Effect)
+            Assert.Contains(folder, MessageOf(Sub() Drop(form, folder)))
+            Assert.Equal("", form.ResultTextBox.Text)
         End Using
     End Sub
 
@@ -171,15 +196,10 @@ Public Class FormTests
 
     <Fact>
     Public Sub InfoShowsTitleAndVersion()
-        Dim message As String = Nothing
+        Dim message As String
         Using form As New frmPrüfsumme
             form.Show()
-            WhenOpen("MessageBoxForm",
-                Sub(box)
-                    message = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(box)
-                    Find(Of Button)(box, Function(b) True).PerformClick()
-                End Sub,
-                AddressOf form.FirstMenuItem.PerformClick)
+            message = MessageOf(AddressOf form.FirstMenuItem.PerformClick)
         End Using
         Assert.Contains("Prüfsumme", message)
         Assert.Contains(GetType(frmPrüfsumme).Assembly.GetName().Version.ToString(), message)
