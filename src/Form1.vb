@@ -42,19 +42,19 @@ Public Class frmPrüfsumme
         End If
     End Sub
 
-    Private Function bytes2hex(ByVal temp As Byte()) As String
+    Private Function bytes2hex(ByVal hash As Byte()) As String
         'Funktion konvertiert den Hash-Wert in eine Hexadezimale Zahl
 
 
-        Dim bytes2hex1 As String = String.Empty
+        Dim ergebnis As String = String.Empty
 
-        For i As Integer = 0 To temp.Length - 1
+        For i As Integer = 0 To hash.Length - 1
             ' Hex drops leading zeros, so "00" is put in front and the last two characters are
             ' kept: byte 10 gives "A", then "00A", then "0A".
-            bytes2hex1 &= Microsoft.VisualBasic.Right("00" & Hex(temp(i)), 2)
+            ergebnis &= Microsoft.VisualBasic.Right("00" & Hex(hash(i)), 2)
         Next
 
-        bytes2hex = bytes2hex1
+        bytes2hex = ergebnis
     End Function
 
     Private Sub PathTextBox_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PathTextBox.DragDrop
@@ -82,37 +82,27 @@ Public Class frmPrüfsumme
 
         Try
             'Datei öffnen
-            Using test2 As FileStream = File.OpenRead(Dateipfad)
+            Using datei As FileStream = File.OpenRead(Dateipfad)
 
                 'Eine Kryptoprovider klasse verwenden und die Datei durch die Funktion verarbeiten lassen
                 Select Case method
                     ' Each hash byte becomes two hex characters: MD5 gives 32, SHA-1 40, SHA-256 64,
                     ' SHA-384 96 and SHA-512 128.
                     Case 1
-                        Dim test As MD5CryptoServiceProvider = New MD5CryptoServiceProvider
-                        Dim testbytes As Byte() = test.ComputeHash(test2)
                         'Ausgabe
-                        ResultTextBox.Text = bytes2hex(testbytes)
+                        ResultTextBox.Text = bytes2hex(New MD5CryptoServiceProvider().ComputeHash(datei))
                     Case 2
-                        Dim test As SHA1Managed = New SHA1Managed
-                        Dim testbytes As Byte() = test.ComputeHash(test2)
                         'Ausgabe
-                        ResultTextBox.Text = bytes2hex(testbytes)
+                        ResultTextBox.Text = bytes2hex(New SHA1Managed().ComputeHash(datei))
                     Case 3
-                        Dim test As SHA256Managed = New SHA256Managed
-                        Dim testbytes As Byte() = test.ComputeHash(test2)
                         'Ausgabe
-                        ResultTextBox.Text = bytes2hex(testbytes)
+                        ResultTextBox.Text = bytes2hex(New SHA256Managed().ComputeHash(datei))
                     Case 4
-                        Dim test As SHA384Managed = New SHA384Managed
-                        Dim testbytes As Byte() = test.ComputeHash(test2)
                         'Ausgabe
-                        ResultTextBox.Text = bytes2hex(testbytes)
+                        ResultTextBox.Text = bytes2hex(New SHA384Managed().ComputeHash(datei))
                     Case 5
-                        Dim test As SHA512Managed = New SHA512Managed
-                        Dim testbytes As Byte() = test.ComputeHash(test2)
                         'Ausgabe
-                        ResultTextBox.Text = bytes2hex(testbytes)
+                        ResultTextBox.Text = bytes2hex(New SHA512Managed().ComputeHash(datei))
                 End Select
             End Using
         Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
