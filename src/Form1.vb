@@ -62,7 +62,7 @@ Public Class frmPrüfsumme
         ResultTextBox.Text = String.Empty
 
         'Übergabe des Pfades der Datei an den Hash-Algorithmus
-        Dateipfad = e.Data.GetData("FileDrop")(0)
+        Dateipfad = e.Data.GetData(DataFormats.FileDrop)(0)
         PathTextBox.Text = Mid(Dateipfad, InStrRev(Dateipfad, "\") + 1)
         Call rechnen(cmode)
     End Sub
