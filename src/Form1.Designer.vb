@@ -15,7 +15,7 @@ Partial Class frmPrüfsumme
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents MeasureLabel As System.Windows.Forms.Label
-    Friend WithEvents StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents MethodLabel As System.Windows.Forms.Label
     Friend WithEvents FileDialog As System.Windows.Forms.OpenFileDialog
     Friend WithEvents PathLabel As System.Windows.Forms.Label
     Friend WithEvents PathTextBox As System.Windows.Forms.TextBox
@@ -23,13 +23,13 @@ Partial Class frmPrüfsumme
     Friend WithEvents ResultLabel As System.Windows.Forms.Label
     Friend WithEvents ResultTextBox As System.Windows.Forms.TextBox
     Friend WithEvents AppMenu As System.Windows.Forms.MainMenu
-    Friend WithEvents SecondMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents ExitMenuItem As System.Windows.Forms.MenuItem
     Friend WithEvents Md5RadioButton As System.Windows.Forms.RadioButton
     Friend WithEvents Sha1RadioButton As System.Windows.Forms.RadioButton
     Friend WithEvents Sha256RadioButton As System.Windows.Forms.RadioButton
     Friend WithEvents Sha384RadioButton As System.Windows.Forms.RadioButton
     Friend WithEvents Sha512RadioButton As System.Windows.Forms.RadioButton
-    Friend WithEvents FirstMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents InfoMenuItem As System.Windows.Forms.MenuItem
 
     'Hinweis: Die folgende Prozedur ist für den Windows Form-Designer erforderlich.
     'Das Bearbeiten ist mit dem Windows Form-Designer möglich.  
@@ -44,15 +44,15 @@ Partial Class frmPrüfsumme
         Me.ResultLabel = New System.Windows.Forms.Label
         Me.ResultTextBox = New System.Windows.Forms.TextBox
         Me.AppMenu = New System.Windows.Forms.MainMenu(Me.components)
-        Me.FirstMenuItem = New System.Windows.Forms.MenuItem
-        Me.SecondMenuItem = New System.Windows.Forms.MenuItem
+        Me.InfoMenuItem = New System.Windows.Forms.MenuItem
+        Me.ExitMenuItem = New System.Windows.Forms.MenuItem
         Me.Md5RadioButton = New System.Windows.Forms.RadioButton
         Me.Sha1RadioButton = New System.Windows.Forms.RadioButton
         Me.Sha256RadioButton = New System.Windows.Forms.RadioButton
         Me.Sha384RadioButton = New System.Windows.Forms.RadioButton
         Me.Sha512RadioButton = New System.Windows.Forms.RadioButton
         Me.MeasureLabel = New System.Windows.Forms.Label
-        Me.StatusLabel = New System.Windows.Forms.Label
+        Me.MethodLabel = New System.Windows.Forms.Label
         Me.SuspendLayout()
         '
         'PathLabel
@@ -99,17 +99,17 @@ Partial Class frmPrüfsumme
         '
         'AppMenu
         '
-        Me.AppMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.FirstMenuItem, Me.SecondMenuItem})
+        Me.AppMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.InfoMenuItem, Me.ExitMenuItem})
         '
-        'FirstMenuItem
+        'InfoMenuItem
         '
-        Me.FirstMenuItem.Index = 0
-        Me.FirstMenuItem.Text = "Info"
+        Me.InfoMenuItem.Index = 0
+        Me.InfoMenuItem.Text = "Info"
         '
-        'SecondMenuItem
+        'ExitMenuItem
         '
-        Me.SecondMenuItem.Index = 1
-        Me.SecondMenuItem.Text = "Exit"
+        Me.ExitMenuItem.Index = 1
+        Me.ExitMenuItem.Text = "Exit"
         '
         'Md5RadioButton
         '
@@ -176,14 +176,14 @@ Partial Class frmPrüfsumme
         Me.MeasureLabel.TabIndex = 12
         Me.MeasureLabel.Text = "Label2"
         '
-        'StatusLabel
+        'MethodLabel
         '
-        Me.StatusLabel.AutoSize = True
-        Me.StatusLabel.Location = New System.Drawing.Point(10, 83)
-        Me.StatusLabel.Name = "Label4"
-        Me.StatusLabel.Size = New System.Drawing.Size(53, 13)
-        Me.StatusLabel.TabIndex = 13
-        Me.StatusLabel.Text = "Methode"
+        Me.MethodLabel.AutoSize = True
+        Me.MethodLabel.Location = New System.Drawing.Point(10, 83)
+        Me.MethodLabel.Name = "Label4"
+        Me.MethodLabel.Size = New System.Drawing.Size(53, 13)
+        Me.MethodLabel.TabIndex = 13
+        Me.MethodLabel.Text = "Methode"
         '
         'frmPrüfsumme
         '
@@ -192,7 +192,7 @@ Partial Class frmPrüfsumme
         Me.AutoSize = True
         Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.ClientSize = New System.Drawing.Size(456, 122)
-        Me.Controls.Add(Me.StatusLabel)
+        Me.Controls.Add(Me.MethodLabel)
         Me.Controls.Add(Me.MeasureLabel)
         Me.Controls.Add(Me.Sha512RadioButton)
         Me.Controls.Add(Me.Sha384RadioButton)

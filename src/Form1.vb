@@ -154,11 +154,11 @@ Public Class frmPrüfsumme
         ResultTextBox.SelectAll()
     End Sub
 
-    Private Sub FirstMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstMenuItem.Click
-        MsgBox(Me.Text & " " & My.Application.Info.Version.ToString(), MsgBoxStyle.Information, FirstMenuItem.Text)
+    Private Sub InfoMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InfoMenuItem.Click
+        MsgBox(Me.Text & " " & My.Application.Info.Version.ToString(), MsgBoxStyle.Information, InfoMenuItem.Text)
     End Sub
 
-    Private Sub SecondMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondMenuItem.Click
+    Private Sub ExitMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitMenuItem.Click
         Me.Close()
     End Sub
 End Class

@@ -199,7 +199,7 @@ Public Class FormTests
         Dim message As String
         Using form As New frmPrüfsumme
             form.Show()
-            message = MessageOf(AddressOf form.FirstMenuItem.PerformClick)
+            message = MessageOf(AddressOf form.InfoMenuItem.PerformClick)
         End Using
         Assert.Contains("Prüfsumme", message)
         Assert.Contains(GetType(frmPrüfsumme).Assembly.GetName().Version.ToString(), message)
@@ -209,7 +209,7 @@ Public Class FormTests
     Public Sub ExitClosesTheWindow()
         Dim form As New frmPrüfsumme
         form.Show()
-        form.SecondMenuItem.PerformClick()
+        form.ExitMenuItem.PerformClick()
         Assert.True(form.IsDisposed)
     End Sub
 End Class
