@@ -59,7 +59,7 @@ Partial Class frmPrüfsumme
         '
         Me.PathLabel.AutoSize = True
         Me.PathLabel.Location = New System.Drawing.Point(10, 15)
-        Me.PathLabel.Name = "Label1"
+        Me.PathLabel.Name = "PathLabel"
         Me.PathLabel.Size = New System.Drawing.Size(32, 13)
         Me.PathLabel.TabIndex = 1
         Me.PathLabel.Text = "Datei"
@@ -68,14 +68,14 @@ Partial Class frmPrüfsumme
         '
         Me.PathTextBox.AllowDrop = True
         Me.PathTextBox.Location = New System.Drawing.Point(78, 12)
-        Me.PathTextBox.Name = "TextBox1"
+        Me.PathTextBox.Name = "PathTextBox"
         Me.PathTextBox.Size = New System.Drawing.Size(310, 20)
         Me.PathTextBox.TabIndex = 2
         '
         'BrowseButton
         '
         Me.BrowseButton.Location = New System.Drawing.Point(402, 11)
-        Me.BrowseButton.Name = "Button2"
+        Me.BrowseButton.Name = "BrowseButton"
         Me.BrowseButton.Size = New System.Drawing.Size(24, 20)
         Me.BrowseButton.TabIndex = 3
         Me.BrowseButton.Text = "..."
@@ -84,7 +84,7 @@ Partial Class frmPrüfsumme
         '
         Me.ResultLabel.AutoSize = True
         Me.ResultLabel.Location = New System.Drawing.Point(10, 43)
-        Me.ResultLabel.Name = "Label3"
+        Me.ResultLabel.Name = "ResultLabel"
         Me.ResultLabel.Size = New System.Drawing.Size(59, 13)
         Me.ResultLabel.TabIndex = 5
         Me.ResultLabel.Text = "Prüfsumme"
@@ -92,7 +92,7 @@ Partial Class frmPrüfsumme
         'ResultTextBox
         '
         Me.ResultTextBox.Location = New System.Drawing.Point(78, 40)
-        Me.ResultTextBox.Name = "TextBox2"
+        Me.ResultTextBox.Name = "ResultTextBox"
         Me.ResultTextBox.ReadOnly = True
         Me.ResultTextBox.Size = New System.Drawing.Size(350, 20)
         Me.ResultTextBox.TabIndex = 6
@@ -116,7 +116,7 @@ Partial Class frmPrüfsumme
         Me.Md5RadioButton.AutoSize = True
         Me.Md5RadioButton.Checked = True
         Me.Md5RadioButton.Location = New System.Drawing.Point(86, 81)
-        Me.Md5RadioButton.Name = "RadioButton1"
+        Me.Md5RadioButton.Name = "Md5RadioButton"
         Me.Md5RadioButton.Size = New System.Drawing.Size(48, 17)
         Me.Md5RadioButton.TabIndex = 7
         Me.Md5RadioButton.TabStop = True
@@ -127,7 +127,7 @@ Partial Class frmPrüfsumme
         '
         Me.Sha1RadioButton.AutoSize = True
         Me.Sha1RadioButton.Location = New System.Drawing.Point(145, 81)
-        Me.Sha1RadioButton.Name = "RadioButton2"
+        Me.Sha1RadioButton.Name = "Sha1RadioButton"
         Me.Sha1RadioButton.Size = New System.Drawing.Size(53, 17)
         Me.Sha1RadioButton.TabIndex = 8
         Me.Sha1RadioButton.Text = "SHA1"
@@ -137,7 +137,7 @@ Partial Class frmPrüfsumme
         '
         Me.Sha256RadioButton.AutoSize = True
         Me.Sha256RadioButton.Location = New System.Drawing.Point(209, 81)
-        Me.Sha256RadioButton.Name = "RadioButton3"
+        Me.Sha256RadioButton.Name = "Sha256RadioButton"
         Me.Sha256RadioButton.Size = New System.Drawing.Size(65, 17)
         Me.Sha256RadioButton.TabIndex = 9
         Me.Sha256RadioButton.TabStop = True
@@ -148,7 +148,7 @@ Partial Class frmPrüfsumme
         '
         Me.Sha384RadioButton.AutoSize = True
         Me.Sha384RadioButton.Location = New System.Drawing.Point(285, 81)
-        Me.Sha384RadioButton.Name = "RadioButton4"
+        Me.Sha384RadioButton.Name = "Sha384RadioButton"
         Me.Sha384RadioButton.Size = New System.Drawing.Size(65, 17)
         Me.Sha384RadioButton.TabIndex = 10
         Me.Sha384RadioButton.TabStop = True
@@ -159,7 +159,7 @@ Partial Class frmPrüfsumme
         '
         Me.Sha512RadioButton.AutoSize = True
         Me.Sha512RadioButton.Location = New System.Drawing.Point(361, 81)
-        Me.Sha512RadioButton.Name = "RadioButton5"
+        Me.Sha512RadioButton.Name = "Sha512RadioButton"
         Me.Sha512RadioButton.Size = New System.Drawing.Size(65, 17)
         Me.Sha512RadioButton.TabIndex = 11
         Me.Sha512RadioButton.TabStop = True
@@ -171,7 +171,7 @@ Partial Class frmPrüfsumme
         Me.MeasureLabel.AutoSize = True
         Me.MeasureLabel.ForeColor = System.Drawing.SystemColors.Control
         Me.MeasureLabel.Location = New System.Drawing.Point(75, 63)
-        Me.MeasureLabel.Name = "Label2"
+        Me.MeasureLabel.Name = "MeasureLabel"
         Me.MeasureLabel.Size = New System.Drawing.Size(31, 13)
         Me.MeasureLabel.TabIndex = 12
         Me.MeasureLabel.Text = "Label2"
@@ -180,7 +180,7 @@ Partial Class frmPrüfsumme
         '
         Me.MethodLabel.AutoSize = True
         Me.MethodLabel.Location = New System.Drawing.Point(10, 83)
-        Me.MethodLabel.Name = "Label4"
+        Me.MethodLabel.Name = "MethodLabel"
         Me.MethodLabel.Size = New System.Drawing.Size(53, 13)
         Me.MethodLabel.TabIndex = 13
         Me.MethodLabel.Text = "Methode"
